@@ -1164,7 +1164,7 @@ Public Class Form1
 
         Panel1.AutoScroll = False
         OpenFileDialog1.FilterIndex = 1
-        OpenFileDialog1.Filter = "Ine Files(*.gif; *.bmp; *.jpg; *.jpeg; *.png;)|*.bmp ; *.jpg; *.jpeg; *.png"
+        OpenFileDialog1.Filter = "Ine Files(*.gif; *.bmp; *.jpg; *.jpeg; *.png;)|*.gif; *.bmp ; *.jpg; *.jpeg; *.png"
 
 
         If OpenFileDialog1.ShowDialog() = DialogResult.OK Then
