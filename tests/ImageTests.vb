@@ -212,4 +212,91 @@ Public Class ImageTests
             Assert.Equal(0, Block(f, 8, 0).A)
         End Using
     End Sub
+    Private Shared Function Framed(f As Form1) As Form1
+        f.Yokox.Value = 40
+        f.Tatey.Value = 30
+        Press(f, Keys.Right)
+        Press(f, Keys.Right)
+        Press(f, Keys.Down)
+        Return f
+    End Function
+
+    <Fact>
+    Sub CopyTakesExactlyTheFramedPixels()
+        Using f = Framed(Loaded(300, 200))
+            f.Gzcopy.PerformClick()
+            Assert.True(f.Setumei.Visible)
+            Assert.Equal("クリップボードに保存しました。", f.Setumei.Text)
+            Dim crop = CType(f.PictureBox1.Image, Bitmap)
+            Assert.Equal(New Size(40, 30), crop.Size)
+            AssertPixel(2, 1, crop.GetPixel(0, 0))
+            AssertPixel(41, 30, crop.GetPixel(39, 29))
+            f.PictureBox1.Image = Nothing
+            Press(f, Keys.Control Or Keys.C)
+            AssertPixel(41, 30, CType(f.PictureBox1.Image, Bitmap).GetPixel(39, 29))
+        End Using
+    End Sub
+
+    <Fact>
+    Sub CropFollowsTheScrolledImage()
+        Using f = Loaded(1200, 900)
+            f.Panel1.AutoScrollPosition = New Point(100, 50)
+            Assert.Equal(New Point(-100, -50), f.PictureBox2.Location)
+            f.Gzcopy.PerformClick()
+            AssertPixel(100, 50, CType(f.PictureBox1.Image, Bitmap).GetPixel(0, 0))
+        End Using
+    End Sub
+
+    <Fact>
+    Sub SaveWritesTheFramedPixels()
+        Using f = Framed(Loaded(300, 200))
+            Dim path = IO.Path.Combine(IO.Path.GetTempPath, Guid.NewGuid.ToString & ".png")
+            Choose(f.SaveFileDialog1, path, Sub() f.Gsave.PerformClick())
+            Using saved As New Bitmap(path)
+                Assert.Equal(ImageFormat.Png.Guid, saved.RawFormat.Guid)
+                Assert.Equal(New Size(40, 30), saved.Size)
+                AssertPixel(2, 1, saved.GetPixel(0, 0))
+                AssertPixel(41, 30, saved.GetPixel(39, 29))
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Sub SaveFormatFollowsTheExtension()
+        Using f = Loaded(30, 20)
+            For Each c In {(".jpeg", ImageFormat.Jpeg), (".JPG", ImageFormat.Jpeg), (".gif", ImageFormat.Gif), (".bmp", ImageFormat.Bmp)}
+                f.SaveFileDialog1.FileName = IO.Path.Combine(IO.Path.GetTempPath, Guid.NewGuid.ToString & c.Item1)
+                Fire(f, "SaveFileDialog1_FileOk", New CancelEventArgs())
+                Using saved As New Bitmap(f.SaveFileDialog1.FileName)
+                    Assert.Equal(c.Item2.Guid, saved.RawFormat.Guid)
+                End Using
+            Next
+            f.SaveFileDialog1.FileName = IO.Path.Combine(IO.Path.GetTempPath, Guid.NewGuid.ToString & ".tif")
+            Fire(f, "SaveFileDialog1_FileOk", New CancelEventArgs())
+            Assert.False(File.Exists(f.SaveFileDialog1.FileName))
+        End Using
+    End Sub
+
+    <Fact>
+    Sub FrameColourBackgroundAndHints()
+        Using f = Loaded(60, 40)
+            For Each c In {(f.Wakub, Color.Black), (f.Wakuw, Color.Yellow), (f.Wakur, Color.Red)}
+                c.Item1.PerformClick()
+                Assert.All({f.Wakuleft, f.Wakutop, f.Wakuright, f.Wakubottom}, Sub(bar) Assert.Equal(c.Item2, bar.BackColor))
+            Next
+            Fire(f, "CheckBox3_Click", EventArgs.Empty)
+            Assert.Equal({Color.LightGray, Color.WhiteSmoke}, {f.Panel1.BackColor, f.BackColor})
+            Fire(f, "CheckBox3_Click", EventArgs.Empty)
+            Assert.Equal({Color.White, Color.White}, {f.Panel1.BackColor, f.BackColor})
+            Fire(f, "Gzcopy_MouseEnter", EventArgs.Empty)
+            Assert.True(f.Setumei.Visible)
+            Assert.Equal("切取画像をコピーし、他で貼り付け", f.Setumei.Text)
+            Fire(f, "CheckBox2_Click", EventArgs.Empty)
+            Assert.False(f.Setumei.Visible Or f.Setumeia.Visible)
+            Fire(f, "Gsave_MouseEnter", EventArgs.Empty)
+            Assert.False(f.Setumei.Visible)
+            Fire(f, "CheckBox2_Click", EventArgs.Empty)
+            Assert.True(f.Setumeia.Visible)
+        End Using
+    End Sub
 End Class

@@ -9,4 +9,21 @@ Public Class StartTests
             Assert.Equal("画像ファイルをここにドラッグ＆ドロップしてもＯＫ", f.Setumei.Text)
         End Using
     End Sub
+    <Fact>
+    Sub ExitClosesTheWindow()
+        Dim f = Shown()
+        f.SyuryoMenuItem.PerformClick()
+        Assert.True(f.IsDisposed)
+    End Sub
+
+    <Fact>
+    Sub ResizeKeepsTheMinimumAndThePanelFollows()
+        Using f = Shown()
+            Fire(f, "Form1_DragDrop", Drop(Picture(60, 40, Imaging.ImageFormat.Png, ".png")))
+            f.Size = New Size(600, 400)
+            Fire(f, "Form1_ResizeEnd", EventArgs.Empty)
+            Assert.Equal(New Size(800, 600), f.Size)
+            Assert.Equal(New Size(850, 650), f.Panel1.Size)
+        End Using
+    End Sub
 End Class
