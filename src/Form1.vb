@@ -1200,6 +1200,8 @@ Public Class Form1
     End Sub
 
     Private Sub Gsave_Click(sender As Object, e As EventArgs) Handles Gsave.Click
+        ' In web mode the page is captured first, as for copy, since the save reads PictureBox2.
+        If wbon = 1 Then PictureBox2.Image = webCapture(WebView21)
         SaveFileDialog1.Filter = "PNG形式|*.png|JPEG形式|*.jpeg|JPG形式|*.jpg|GIF形式|*.gif|BMP形式|*.bmp"
         SaveFileDialog1.ShowDialog()
     End Sub
