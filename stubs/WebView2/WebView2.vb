@@ -32,7 +32,6 @@ Namespace Global.Microsoft.Web.WebView2.WinForms
 
         Public Sub Reload()
             Invalidate()
-            If Not IsHandleCreated Then CreateHandle()
             BeginInvoke(New MethodInvoker(Sub() RaiseEvent NavigationCompleted(Me, New Core.CoreWebView2NavigationCompletedEventArgs())))
         End Sub
 
