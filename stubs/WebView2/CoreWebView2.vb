@@ -1,12 +1,11 @@
 ' Stand-in for the core types of the Microsoft.Web.WebView2 package (see WebView2.vb beside it).
-' CapturePreviewAsync writes a picture of what the stand-in control shows into the stream.
+' CapturePreviewAsync writes a PNG of what the stand-in control shows into the stream.
 Imports System.IO
 Imports System.Threading.Tasks
 
 Namespace Global.Microsoft.Web.WebView2.Core
     Public Enum CoreWebView2CapturePreviewImageFormat
         Png
-        Jpeg
     End Enum
 
     Public Class CoreWebView2NavigationCompletedEventArgs
@@ -23,7 +22,7 @@ Namespace Global.Microsoft.Web.WebView2.Core
         Public Function CapturePreviewAsync(imageFormat As CoreWebView2CapturePreviewImageFormat, imageStream As Stream) As Task
             Using bmp As New Bitmap(view.Width, view.Height)
                 view.DrawToBitmap(bmp, New Rectangle(0, 0, view.Width, view.Height))
-                bmp.Save(imageStream, If(imageFormat = CoreWebView2CapturePreviewImageFormat.Png, Imaging.ImageFormat.Png, Imaging.ImageFormat.Jpeg))
+                bmp.Save(imageStream, Imaging.ImageFormat.Png)
             End Using
             Return Task.CompletedTask
         End Function
