@@ -3,12 +3,6 @@ Imports System.Drawing.Imaging
 Imports System.IO
 
 Public Class ImageTests
-    Private Shared Function Loaded(width As Integer, height As Integer) As Form1
-        Dim f = Shown()
-        Fire(f, "Form1_DragDrop", Drop(Picture(width, height, ImageFormat.Png, ".png")))
-        Return f
-    End Function
-
     Private Shared Sub AssertShown(f As Form1, path As String, size As String)
         Assert.Equal(size, f.Gzsize.Text)
         Assert.Equal(path, f.TextBox1.Text)

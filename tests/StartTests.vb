@@ -18,8 +18,7 @@ Public Class StartTests
 
     <Fact>
     Sub ResizeKeepsTheMinimumAndThePanelFollows()
-        Using f = Shown()
-            Fire(f, "Form1_DragDrop", Drop(Picture(60, 40, Imaging.ImageFormat.Png, ".png")))
+        Using f = Loaded(60, 40)
             f.Size = New Size(600, 400)
             Fire(f, "Form1_ResizeEnd", EventArgs.Empty)
             Assert.Equal(New Size(800, 600), f.Size)

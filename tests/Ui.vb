@@ -1,5 +1,4 @@
 Imports System.Drawing.Imaging
-Imports System.IO
 Imports System.Reflection
 
 ''' <summary>
@@ -13,6 +12,13 @@ Friend Module Ui
         Dim f As New Form1()
         f.Show()
         Application.DoEvents()
+        Return f
+    End Function
+
+    ''' <summary>Form1 shown with a dropped PNG Picture of that size.</summary>
+    Function Loaded(width As Integer, height As Integer) As Form1
+        Dim f = Shown()
+        Fire(f, "Form1_DragDrop", Drop(Picture(width, height, ImageFormat.Png, ".png")))
         Return f
     End Function
 
