@@ -1039,12 +1039,10 @@ Public Class Form1
         If MX > 0 And MY > 0 Then
             CheckBox1.Visible = True
 
-            ' mvX, the variable that Wakumv reads for the frame position, is used here to hold the
-            ' handle's new left edge.
-            mvX = Sikakum.Left + pX - MX
-            If mvX - Wakuleft.Right >= 1 Then
-                Sikakum.Left = mvX
-                Yokox.Value = mvX - Wakuleft.Right
+            Dim x As Integer = Sikakum.Left + pX - MX
+            If x - Wakuleft.Right >= 1 Then
+                Sikakum.Left = x
+                Yokox.Value = x - Wakuleft.Right
                 Wakutop.Width = Yokox.Value + 4
                 Wakuright.Left = Wakuleft.Right + Yokox.Value
                 Wakubottom.Width = Yokox.Value + 4
@@ -1081,11 +1079,11 @@ Public Class Form1
         If MX > 0 And MY > 0 Then
 
             CheckBox1.Visible = True
-            mvY = Sikakud.Top + pY - MY
+            Dim y As Integer = Sikakud.Top + pY - MY
             ' The height must stay at least 1 pixel.
-            If mvY - Wakutop.Bottom >= 1 Then
-                Sikakud.Top = mvY
-                Tatey.Value = mvY - Wakutop.Bottom
+            If y - Wakutop.Bottom >= 1 Then
+                Sikakud.Top = y
+                Tatey.Value = y - Wakutop.Bottom
                 Wakuleft.Height = Tatey.Value
                 Wakuright.Height = Tatey.Value
                 Wakubottom.Top = Wakutop.Bottom + Tatey.Value

@@ -115,6 +115,20 @@ Public Class ImageTests
     End Sub
 
     <Fact>
+    Sub EdgeHandleDragLeavesTheFrameWhereItIs()
+        Using f = Loaded(400, 300)
+            Fire(f, "Sikakum_MouseDown", Mouse(3, 3))
+            Fire(f, "Sikakum_MouseMove", Mouse(83, 3))
+            Fire(f, "Yokox_KeyPress", New KeyPressEventArgs(ChrW(Keys.Enter)))
+            Fire(f, "Sikakud_MouseDown", Mouse(3, 3))
+            Fire(f, "Sikakud_MouseMove", Mouse(3, 83))
+            Fire(f, "Tatey_KeyPress", New KeyPressEventArgs(ChrW(Keys.Enter)))
+            Assert.Equal({130D, 130D}, {f.Yokox.Value, f.Tatey.Value})
+            Assert.Equal(New Point(f.Panel1.Left, f.Panel1.Top), New Point(f.Wakuleft.Right, f.Wakutop.Bottom))
+        End Using
+    End Sub
+
+    <Fact>
     Sub SquareCornerDragTakesTheSmallerSize()
         Using f = Loaded(300, 200)
             f.CheckBox1.Checked = True
