@@ -88,8 +88,11 @@ Friend Module Ui
         Return texts
     End Function
 
-    ''' <summary>Runs act and hands path to the file dialog it opens, as if typed and opened.</summary>
+    ''' <summary>Runs act and hands path to the file dialog it opens, as if typed and opened.
+    ''' The dialog opens in the test folder, which holds no pictures: Mono's dialog, closed while it
+    ''' still makes thumbnails of a folder's pictures, deadlocks.</summary>
     Sub Choose(dialog As FileDialog, path As String, act As Action)
+        dialog.InitialDirectory = Environment.CurrentDirectory
         Answering(Sub()
                       Dim box = CType(GetType(FileDialog).GetField("fileNameComboBox", Hidden).GetValue(dialog), ComboBox)
                       If box Is Nothing OrElse Not box.Visible Then Exit Sub
