@@ -702,7 +702,7 @@ Public Class Form1
     End Sub
 
     Sub Cbcopy()
-
+        If PictureBox2.Image Is Nothing Then Exit Sub
 
         PictureBox1.Image = Nothing
         PictureBox1.Width = Yokox.Value
@@ -958,7 +958,7 @@ Public Class Form1
     ''' nothing unless rpon is 1.
     ''' </summary>
     Private Sub Kakudai()
-        If rpon = 0 Then Exit Sub
+        If rpon = 0 OrElse PictureBox2.Image Is Nothing Then Exit Sub
         Dim kotei As Color
 
         Dim Simg As New Bitmap(200, 200)
@@ -1200,6 +1200,7 @@ Public Class Form1
     Private Sub Gsave_Click(sender As Object, e As EventArgs) Handles Gsave.Click
         ' In web mode the page is captured first, as for copy, since the save reads PictureBox2.
         If wbon = 1 Then PictureBox2.Image = webCapture(WebView21)
+        If PictureBox2.Image Is Nothing Then Exit Sub
         SaveFileDialog1.Filter = "PNG形式|*.png|JPEG形式|*.jpeg|JPG形式|*.jpg|GIF形式|*.gif|BMP形式|*.bmp"
         SaveFileDialog1.ShowDialog()
     End Sub
@@ -1510,8 +1511,9 @@ Public Class Form1
 
     ''' <summary>
     ''' Grabs the visible page of the WebView2 as a PNG image. Any exception returns Nothing, and
-    ''' every caller stores the result straight into PictureBox2.Image. The stream is not disposed
-    ''' here, because Image.FromStream needs its stream to stay open for as long as the image lives.
+    ''' every caller stores the result straight into PictureBox2.Image, where copy, save and the
+    ''' magnifier then do nothing. The stream is not disposed here, because Image.FromStream needs
+    ''' its stream to stay open for as long as the image lives.
     ''' </summary>
     Public Function webCapture(ByVal WebView2 As Microsoft.Web.WebView2.WinForms.WebView2) As Image
         Try

@@ -93,6 +93,17 @@ Public Class WebTests
     End Sub
 
     <Fact>
+    Sub CopySaveAndMagnifierDoNothingBeforeTheWebViewHasStarted()
+        Using f = Shown()
+            f.GoogleToolStripMenuItem.PerformClick()
+            f.Gzcopy.PerformClick()
+            Assert.Empty(MessageBoxes(DialogResult.OK, Sub() Choose(f.SaveFileDialog1, "none.png", Sub() f.Gsave.PerformClick())))
+            Fire(f, "PictureBox3_Click", EventArgs.Empty)
+            Assert.False(f.Setumei.Visible)
+        End Using
+    End Sub
+
+    <Fact>
     Sub CtrlAndFrameDragFreezeThePage()
         Using f = Browsing("YahooToolStripMenuItem")
             Press(f, Keys.ControlKey Or Keys.Control)

@@ -1,6 +1,8 @@
 ' Stand-in for the WinForms control of the Microsoft.Web.WebView2 package, built where its browser
 ' engine can't run (see README). It loads no page: it shows the address it was sent to and raises
-' NavigationCompleted through the message loop. Only the members that Form1 uses are here.
+' NavigationCompleted through the message loop. As in the real control, CoreWebView2 is Nothing
+' until the first address set has started the core, through the message loop. Only the members
+' that Form1 uses are here.
 Namespace Global.Microsoft.Web.WebView2.WinForms
     Public Class WebView2
         Inherits Control
@@ -9,10 +11,6 @@ Namespace Global.Microsoft.Web.WebView2.WinForms
         Private mSource As Uri
 
         Public Event NavigationCompleted As EventHandler(Of Core.CoreWebView2NavigationCompletedEventArgs)
-
-        Public Sub New()
-            CoreWebView2 = New Core.CoreWebView2(Me)
-        End Sub
 
         Public ReadOnly Property CoreWebView2 As Core.CoreWebView2
         Public Property AllowExternalDrop As Boolean
@@ -26,6 +24,7 @@ Namespace Global.Microsoft.Web.WebView2.WinForms
             End Get
             Set(value As Uri)
                 mSource = value
+                If CoreWebView2 Is Nothing Then BeginInvoke(New MethodInvoker(Sub() _CoreWebView2 = New Core.CoreWebView2(Me)))
                 Reload()
             End Set
         End Property
