@@ -1177,7 +1177,9 @@ Public Class Form1
 
                 PictureBox2.Visible = True
                 PictureBox2.SizeMode = PictureBoxSizeMode.AutoSize
-                PictureBox2.Image = System.Drawing.Image.FromStream(fstream)
+                Using src As Image = System.Drawing.Image.FromStream(fstream)
+                    PictureBox2.Image = New Bitmap(src)
+                End Using
                 If wbon = 1 Then WebView21.Reload()
                 wbon = 0
                 Awase()
@@ -1390,7 +1392,16 @@ Public Class Form1
         ' Only the first dropped file is loaded.
         files = CType(e.Data.GetData(DataFormats.FileDrop), String())
         Using fst As New System.IO.FileStream(files(0), System.IO.FileMode.Open, System.IO.FileAccess.Read)
-            Dim img As Image = Image.FromStream(fst)
+            Dim img As Image
+            Try
+                Using src As Image = Image.FromStream(fst)
+                    img = New Bitmap(src)
+                End Using
+            Catch ex As Exception
+                MessageBox.Show("画像を読み込めません。", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Panel1.AutoScroll = True
+                Exit Sub
+            End Try
             PictureBox2.SizeMode = PictureBoxSizeMode.AutoSize
             PictureBox2.Visible = True
             PictureBox2.Image = img
@@ -1420,7 +1431,15 @@ Public Class Form1
         Dim files As String()
         files = CType(e.Data.GetData(DataFormats.FileDrop), String())
         Using fst As New System.IO.FileStream(files(0), System.IO.FileMode.Open, System.IO.FileAccess.Read)
-            Dim img As Image = Image.FromStream(fst)
+            Dim img As Image
+            Try
+                Using src As Image = Image.FromStream(fst)
+                    img = New Bitmap(src)
+                End Using
+            Catch ex As Exception
+                MessageBox.Show("画像を読み込めません。", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
+            End Try
             PictureBox2.SizeMode = PictureBoxSizeMode.AutoSize
             PictureBox2.Visible = True
             PictureBox2.Image = img
@@ -1678,7 +1697,16 @@ Public Class Form1
         Dim files As String()
         files = CType(e.Data.GetData(DataFormats.FileDrop), String())
         Using fst As New System.IO.FileStream(files(0), System.IO.FileMode.Open, System.IO.FileAccess.Read)
-            Dim img As Image = Image.FromStream(fst)
+            Dim img As Image
+            Try
+                Using src As Image = Image.FromStream(fst)
+                    img = New Bitmap(src)
+                End Using
+            Catch ex As Exception
+                MessageBox.Show("画像を読み込めません。", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Panel1.AutoScroll = True
+                Exit Sub
+            End Try
             PictureBox2.SizeMode = PictureBoxSizeMode.AutoSize
             PictureBox2.Visible = True
             PictureBox2.Image = img

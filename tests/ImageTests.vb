@@ -40,6 +40,11 @@ Public Class ImageTests
             Dim path = Picture(120, 80, ImageFormat.Bmp, ".bmp")
             Fire(f, handler, Drop(path))
             AssertShown(f, path, "120×80")
+            Dim text = IO.Path.ChangeExtension(path, ".txt")
+            File.WriteAllText(text, "no picture")
+            Assert.Equal({"画像を読み込めません。"}, MessageBoxes(DialogResult.OK, Sub() Fire(f, handler, Drop(text))))
+            AssertShown(f, path, "120×80")
+            Assert.True(f.Panel1.AutoScroll)
         End Using
     End Sub
 
