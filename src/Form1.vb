@@ -72,8 +72,8 @@ Public Class Form1
     Public pY As Short
 
     ''' <summary>
-    ''' Web history with indices 0..300. Slot 0 holds the start address set by the menu item, and
-    ''' the first completed navigation writes it again into slot 1.
+    ''' Web history, with indices 0..300 at first and more as it grows. Slot 0 holds the start
+    ''' address set by the menu item, and the first completed navigation writes it again into slot 1.
     ''' </summary>
     Public bkurl(300) As String
 
@@ -99,6 +99,7 @@ Public Class Form1
         Dim r As New Rectangle(0, 0, PictureBox1.Width, PictureBox1.Height)
         g2.DrawImage(oImage, r, trimRect, GraphicsUnit.Pixel)
         g2.Dispose()
+        oImage.Dispose()
         PictureBox1.Image = Simg
 
         Dim tyoubn As New Bitmap(PictureBox1.Image)
@@ -129,6 +130,7 @@ Public Class Form1
         End Try
 
         tyoubn.Dispose()
+        canvasRn.Dispose()
 
         ButtonEx1.Focus()
     End Sub
@@ -722,6 +724,7 @@ Public Class Form1
         Dim r As New Rectangle(0, 0, PictureBox1.Width, PictureBox1.Height)
         g2.DrawImage(oImage, r, trimRect, GraphicsUnit.Pixel)
         g2.Dispose()
+        oImage.Dispose()
         PictureBox1.Image = Simg
 
         Clipboard.SetImage(PictureBox1.Image)
@@ -1296,8 +1299,8 @@ Public Class Form1
 
     End Sub
     Private Sub Tatey_MouseUp(sender As Object, e As MouseEventArgs) Handles Tatey.MouseUp
-        If Wakuright.Left > Panel1.Left + PictureBox2.Width Then
-            Yokox.Value = (Panel1.Left + PictureBox2.Width) - Wakuleft.Left
+        If Wakubottom.Top > Panel1.Top + PictureBox2.Height Then
+            Tatey.Value = (Panel1.Top + PictureBox2.Height) - Wakutop.Top
         End If
 
     End Sub
@@ -1826,6 +1829,7 @@ Public Class Form1
         ' only by the search menu items.
         bksu += 1
         TextBox1.Text = WebView21.Source.ToString
+        If bksu > UBound(bkurl) Then ReDim Preserve bkurl(bksu)
         bkurl(bksu) = TextBox1.Text
         ' The back button appears only once there is a page before the current one beyond the
         ' start entry.
