@@ -35,7 +35,7 @@ Partial Class Form1
         Me.BingToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.Gsave = New System.Windows.Forms.ToolStripMenuItem()
         Me.Gzcopy = New System.Windows.Forms.ToolStripMenuItem()
-        Me.HelpenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.HelpMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.OpenFileDialog1 = New System.Windows.Forms.OpenFileDialog()
         Me.SaveFileDialog1 = New System.Windows.Forms.SaveFileDialog()
         Me.Tatey = New System.Windows.Forms.NumericUpDown()
@@ -114,7 +114,7 @@ Partial Class Form1
         '
         'MenuStrip1
         '
-        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.SyuryoMenuItem, Me.Gzyomi, Me.Gzpast, Me.Webmenu, Me.Gsave, Me.Gzcopy, Me.HelpenuItem})
+        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.SyuryoMenuItem, Me.Gzyomi, Me.Gzpast, Me.Webmenu, Me.Gsave, Me.Gzcopy, Me.HelpMenuItem})
         Me.MenuStrip1.Location = New System.Drawing.Point(0, 0)
         Me.MenuStrip1.Name = "MenuStrip1"
         Me.MenuStrip1.Size = New System.Drawing.Size(784, 24)
@@ -184,11 +184,11 @@ Partial Class Form1
         Me.Gzcopy.Text = "コピー(&C)"
         Me.Gzcopy.Visible = False
         '
-        'HelpenuItem
+        'HelpMenuItem
         '
-        Me.HelpenuItem.Name = "HelpenuItem"
-        Me.HelpenuItem.Size = New System.Drawing.Size(65, 20)
-        Me.HelpenuItem.Text = "ヘルプ(&H)"
+        Me.HelpMenuItem.Name = "HelpMenuItem"
+        Me.HelpMenuItem.Size = New System.Drawing.Size(65, 20)
+        Me.HelpMenuItem.Text = "ヘルプ(&H)"
         '
         'OpenFileDialog1
         '
@@ -776,7 +776,7 @@ Partial Class Form1
     Friend WithEvents ToolStripMenuItem1 As ToolStripSeparator
     Friend WithEvents Setumeik As Label
     Friend WithEvents Gsave As ToolStripMenuItem
-    Friend WithEvents HelpenuItem As ToolStripMenuItem
+    Friend WithEvents HelpMenuItem As ToolStripMenuItem
     Friend WithEvents PictureBox2 As PictureBox
     Friend WithEvents Panel1 As Panel
     Friend WithEvents Label5 As Label

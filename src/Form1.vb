@@ -550,7 +550,7 @@ Public Class Form1
         If stm = 1 Then Setumei.Visible = True
     End Sub
 
-    Private Sub Gyomi_MouseEnter(ByVal sender As Object, ByVal e As EventArgs) Handles Gzyomi.MouseEnter
+    Private Sub Gzyomi_MouseEnter(ByVal sender As Object, ByVal e As EventArgs) Handles Gzyomi.MouseEnter
         Setumei.Left = 64
         Setumei.Top = 28
         Setumei.ForeColor = Color.Black
@@ -1267,7 +1267,7 @@ Public Class Form1
         Setumei.Visible = False
     End Sub
 
-    Private Sub HelpenuItem_Click(sender As Object, e As EventArgs) Handles HelpenuItem.Click
+    Private Sub HelpMenuItem_Click(sender As Object, e As EventArgs) Handles HelpMenuItem.Click
         ' The manual path also depends on the current directory.
         System.Diagnostics.Process.Start(CurDir() & "\manualt.html")
 
@@ -1476,7 +1476,7 @@ Public Class Form1
 
     End Sub
 
-    Private Sub PictureBox3_MouseEnter(sender As Object, e As EventArgs) Handles Kdkyo.MouseEnter
+    Private Sub Kdkyo_MouseEnter(sender As Object, e As EventArgs) Handles Kdkyo.MouseEnter
         Setumei.Left = Kdkyo.Left
         Setumei.Top = 63
         Setumei.ForeColor = Color.Black
@@ -1484,7 +1484,7 @@ Public Class Form1
         If stm = 1 Then Setumei.Visible = True
     End Sub
 
-    Private Sub PictureBox3_MouseLeave(sender As Object, e As EventArgs) Handles Kdkyo.MouseLeave
+    Private Sub Kdkyo_MouseLeave(sender As Object, e As EventArgs) Handles Kdkyo.MouseLeave
         Setumei.Visible = False
     End Sub
 
@@ -1492,7 +1492,7 @@ Public Class Form1
     ''' rpon follows the magnifier's visibility. In web mode the page is captured first, because the
     ''' magnifier reads pixels from PictureBox2.
     ''' </summary>
-    Private Sub PictureBox3_Click(sender As Object, e As EventArgs) Handles Kdkyo.Click
+    Private Sub Kdkyo_Click(sender As Object, e As EventArgs) Handles Kdkyo.Click
         If Rupe.Visible = True Then
             Button1.Visible = False
             Rupe.Visible = False
@@ -1603,7 +1603,7 @@ Public Class Form1
         ButtonEx1.Focus()
     End Sub
 
-    Private Sub Wkmvbtn__MouseMove(ByVal sender As Object, ByVal EventArgs As System.Windows.Forms.MouseEventArgs) Handles Wkmvbtn.MouseMove
+    Private Sub Wkmvbtn_MouseMove(ByVal sender As Object, ByVal EventArgs As System.Windows.Forms.MouseEventArgs) Handles Wkmvbtn.MouseMove
         Dim CurPos As Point = Me.PointToClient(Cursor.Position)
 
         ' The form, Panel1, PictureBox2 and Setumeik MouseMove handlers repeat this same update.

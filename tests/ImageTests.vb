@@ -151,7 +151,7 @@ Public Class ImageTests
         Using f = Loaded(300, 200)
             Fire(f, "Wkmvbtn_MouseDown", Mouse(5, 5))
             CursorAt(f, 100, 150)
-            Fire(f, "Wkmvbtn__MouseMove", Mouse(0, 0))
+            Fire(f, "Wkmvbtn_MouseMove", Mouse(0, 0))
             Fire(f, "Wkmvbtn_MouseUp", Mouse(0, 0))
             Assert.Equal(New Point(95, 145), f.Wkmvbtn.Location)
             Assert.Equal("[80,77]", f.Setumeik.Text)
@@ -186,7 +186,7 @@ Public Class ImageTests
     <Fact>
     Sub MagnifierShowsThePixelsUnderItsMarker()
         Using f = Loaded(300, 200)
-            Fire(f, "PictureBox3_Click", EventArgs.Empty)
+            Fire(f, "Kdkyo_Click", EventArgs.Empty)
             Assert.True(f.Rupe.Visible And f.rpon = 1)
             Assert.Equal(New Size(200, 200), f.Rupe.Image.Size)
             AssertPixel(0, 0, Block(f, 0, 0))
@@ -203,7 +203,7 @@ Public Class ImageTests
             Fire(f, "button1_MouseMove", Mouse(7, 7))
             Fire(f, "button1_MouseUp", Mouse(7, 7))
             Assert.Equal(New Point(308, 308), f.Rupe.Location)
-            Fire(f, "PictureBox3_Click", EventArgs.Empty)
+            Fire(f, "Kdkyo_Click", EventArgs.Empty)
             Assert.False(f.Rupe.Visible Or f.Kdleft.Visible)
             Assert.Equal(0, f.rpon)
         End Using
@@ -212,7 +212,7 @@ Public Class ImageTests
     <Fact>
     Sub MagnifierMarkerStaysInTheFrameAndSamplesOnlyIt()
         Using f = Loaded(300, 200)
-            Fire(f, "PictureBox3_Click", EventArgs.Empty)
+            Fire(f, "Kdkyo_Click", EventArgs.Empty)
             f.kdmvX = 5000
             f.kdmvY = 5000
             f.KdWakumv()

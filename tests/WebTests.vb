@@ -86,7 +86,7 @@ Public Class WebTests
                 Assert.Equal(crop.GetPixel(20, 16), saved.GetPixel(20, 16))
             End Using
             f.PictureBox2.Image = Nothing
-            Fire(f, "PictureBox3_Click", EventArgs.Empty)
+            Fire(f, "Kdkyo_Click", EventArgs.Empty)
             Assert.Equal(page.GetPixel(0, 0), CType(f.PictureBox2.Image, Bitmap).GetPixel(0, 0))
             Assert.NotNull(f.Rupe.Image)
         End Using
@@ -98,7 +98,7 @@ Public Class WebTests
             f.GoogleToolStripMenuItem.PerformClick()
             f.Gzcopy.PerformClick()
             Assert.Empty(MessageBoxes(DialogResult.OK, Sub() Choose(f.SaveFileDialog1, "none.png", Sub() f.Gsave.PerformClick())))
-            Fire(f, "PictureBox3_Click", EventArgs.Empty)
+            Fire(f, "Kdkyo_Click", EventArgs.Empty)
             Assert.False(f.Setumei.Visible)
         End Using
     End Sub
