@@ -105,7 +105,7 @@ Public Class Form1
         Dim tyoubn As New Bitmap(PictureBox1.Image)
 
         '切り抜き範囲を指定
-        Dim rectRn As New RectangleF(0, 0, CType(Yokox.Value, Single), CType(Tatey.Value, Single))
+        Dim rectRn As New RectangleF(0, 0, Yokox.Value, Tatey.Value)
         '切り抜き範囲
         Dim canvasRn As Bitmap = tyoubn.Clone(rectRn, tyoubn.PixelFormat)
         Dim ext As String = System.IO.Path.GetExtension(SaveFileDialog1.FileName)
@@ -296,9 +296,7 @@ Public Class Form1
     ''' </summary>
     Private Sub Gzcopy_Click(sender As Object, e As EventArgs) Handles Gzcopy.Click
         If wbon = 1 Then
-            Dim wimg As Image
-            wimg = webCapture(WebView21)
-            PictureBox2.Image = wimg
+            PictureBox2.Image = webCapture(WebView21)
         End If
 
         Cbcopy()
@@ -435,25 +433,20 @@ Public Class Form1
     Private Sub Sikaku_MouseDown(ByVal sender As Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles Sikaku.MouseDown
         If st = 0 Then Exit Sub
 
-        Dim pX As Single = eventArgs.X
-        Dim pY As Single = eventArgs.Y
-
-        MX = pX
-        MY = pY
+        MX = eventArgs.X
+        MY = eventArgs.Y
 
     End Sub
 
     Private Sub Sikaku_MouseMove(ByVal sender As Object, ByVal EventArgs As System.Windows.Forms.MouseEventArgs) Handles Sikaku.MouseMove
-        Dim pX As Single = EventArgs.X
-        Dim pY As Single = EventArgs.Y
         ' MX and MY hold the press point on the handle, and 0 means no drag. A press on the
         ' handle's first row or column does not start a resize.
         If MX > 0 And MY > 0 Then
             Dim x As Integer
             Dim y As Integer
 
-            x = Sikaku.Left + pX - MX
-            y = Sikaku.Top + pY - MY
+            x = Sikaku.Left + EventArgs.X - MX
+            y = Sikaku.Top + EventArgs.Y - MY
             ' Both sizes must stay at least 1, which matches the NumericUpDown minimum of 1.
             If (x - Wakuleft.Right >= 1) And (y - Wakuleft.Top) >= 1 Then
 
@@ -642,9 +635,7 @@ Public Class Form1
             ' PictureBox2 and sets wbon to 2. KeyDown repeats while wbon is 2 do not capture
             ' again.
             If wbon = 1 Then
-                Dim wimg As Image
-                wimg = webCapture(WebView21)
-                PictureBox2.Image = wimg
+                PictureBox2.Image = webCapture(WebView21)
 
                 WebView21.SendToBack()
                 wbon = 2
@@ -832,9 +823,7 @@ Public Class Form1
         Setumei.Text = "ドラッグ 拡大図移動"
         If stm = 1 Then Setumei.Visible = True
         If wbon = 1 Then
-            Dim wimg As Image
-            wimg = webCapture(WebView21)
-            PictureBox2.Image = wimg
+            PictureBox2.Image = webCapture(WebView21)
         End If
 
     End Sub
@@ -857,8 +846,6 @@ Public Class Form1
     End Sub
 
     Private Sub button1_MouseMove(ByVal sender As Object, ByVal EventArgs As System.Windows.Forms.MouseEventArgs) Handles Button1.MouseMove
-        Dim pX As Single = EventArgs.X
-        Dim pY As Single = EventArgs.Y
         Dim os As Point = Me.PointToClient(Cursor.Position)
         ' Keeps the 15 px handle at Left ≥ 0 and Top ≥ 60. It is drawn centred under the cursor,
         ' and the magnifier sits 15 px to its right and below it.
@@ -1037,12 +1024,10 @@ Public Class Form1
     End Sub
 
     Private Sub Sikakum_MouseMove(ByVal sender As Object, ByVal EventArgs As System.Windows.Forms.MouseEventArgs) Handles Sikakum.MouseMove
-        Dim pX As Single = EventArgs.X
-        Dim pY As Single = EventArgs.Y
         If MX > 0 And MY > 0 Then
             CheckBox1.Visible = True
 
-            Dim x As Integer = Sikakum.Left + pX - MX
+            Dim x As Integer = Sikakum.Left + EventArgs.X - MX
             If x - Wakuleft.Right >= 1 Then
                 Sikakum.Left = x
                 Yokox.Value = x - Wakuleft.Right
@@ -1058,11 +1043,8 @@ Public Class Form1
     End Sub
 
     Private Sub Sikakum_MouseDown(ByVal sender As Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles Sikakum.MouseDown
-        Dim pX As Single = eventArgs.X
-        Dim pY As Single = eventArgs.Y
-
-        MX = pX
-        MY = pY
+        MX = eventArgs.X
+        MY = eventArgs.Y
 
     End Sub
 
@@ -1077,12 +1059,10 @@ Public Class Form1
     End Sub
 
     Private Sub Sikakud_MouseMove(ByVal sender As Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles Sikakud.MouseMove
-        Dim pX As Single = eventArgs.X
-        Dim pY As Single = eventArgs.Y
         If MX > 0 And MY > 0 Then
 
             CheckBox1.Visible = True
-            Dim y As Integer = Sikakud.Top + pY - MY
+            Dim y As Integer = Sikakud.Top + eventArgs.Y - MY
             ' The height must stay at least 1 pixel.
             If y - Wakutop.Bottom >= 1 Then
                 Sikakud.Top = y
@@ -1097,11 +1077,8 @@ Public Class Form1
     End Sub
 
     Private Sub Sikakud_MouseDown(ByVal sender As Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles Sikakud.MouseDown
-        Dim pX As Single = eventArgs.X
-        Dim pY As Single = eventArgs.Y
-
-        MX = pX
-        MY = pY
+        MX = eventArgs.X
+        MY = eventArgs.Y
 
     End Sub
 
@@ -1328,9 +1305,7 @@ Public Class Form1
         KWY = Kdtop.Bottom
         Cursor = Cursors.SizeAll
         If wbon = 1 Then
-            Dim wimg As Image
-            wimg = webCapture(WebView21)
-            PictureBox2.Image = wimg
+            PictureBox2.Image = webCapture(WebView21)
         End If
 
     End Sub
@@ -1413,8 +1388,7 @@ Public Class Form1
             Kdz()
             files = Nothing
         End Using
-        Dim tmp As String = CType(e.Data.GetData(DataFormats.FileDrop), String())(0)
-        TextBox1.Text = tmp
+        TextBox1.Text = CType(e.Data.GetData(DataFormats.FileDrop), String())(0)
         TextBox1.Visible = True
         Panel1.AutoScroll = True
         ButtonEx1.Focus()
@@ -1451,8 +1425,7 @@ Public Class Form1
             Kdz()
             files = Nothing
         End Using
-        Dim tmp As String = CType(e.Data.GetData(DataFormats.FileDrop), String())(0)
-        TextBox1.Text = tmp
+        TextBox1.Text = CType(e.Data.GetData(DataFormats.FileDrop), String())(0)
         TextBox1.Visible = True
         ButtonEx1.Focus()
     End Sub
@@ -1508,9 +1481,7 @@ Public Class Form1
             Rupe.BringToFront()
             Button1.BringToFront()
             If wbon = 1 Then
-                Dim wimg As Image
-                wimg = webCapture(WebView21)
-                PictureBox2.Image = wimg
+                PictureBox2.Image = webCapture(WebView21)
             End If
             rpon = 1
             KdWakumv()
@@ -1572,18 +1543,12 @@ Public Class Form1
         Setumeik.Visible = True
     End Sub
     Private Sub Wkmvbtn_MouseDown(sender As Object, eventArgs As MouseEventArgs) Handles Wkmvbtn.MouseDown
-        Dim pX As Single = eventArgs.X
-        Dim pY As Single = eventArgs.Y
-
-        Dim os As Point = Me.PointToClient(Cursor.Position)
         ' Stores the press point inside the button, so the grab point stays under the cursor. A
         ' press at exactly (0,0) in the button is not seen as a drag, because 0 means no drag.
-        WX = CShort(pX)
-        WY = CShort(pY)
+        WX = eventArgs.X
+        WY = eventArgs.Y
         If wbon = 1 Then
-            Dim wimg As Image
-            wimg = webCapture(WebView21)
-            PictureBox2.Image = wimg
+            PictureBox2.Image = webCapture(WebView21)
 
             ' SendToBack puts the WebView behind Panel1, so the snapshot in PictureBox2 shows
             ' under the frame while dragging.
@@ -1718,8 +1683,7 @@ Public Class Form1
             Kdz()
             files = Nothing
         End Using
-        Dim tmp As String = CType(e.Data.GetData(DataFormats.FileDrop), String())(0)
-        TextBox1.Text = tmp
+        TextBox1.Text = CType(e.Data.GetData(DataFormats.FileDrop), String())(0)
         TextBox1.Visible = True
         Setumei.Visible = False
         Panel1.AutoScroll = True
