@@ -813,7 +813,7 @@ Public Class Form1
         If stm = 1 Then Setumei.Visible = True
     End Sub
 
-    Private Sub button1_MouseDown(ByVal sender As Object, ByVal EventArgs As System.Windows.Forms.MouseEventArgs) Handles Button1.MouseDown
+    Private Sub Button1_MouseDown(ByVal sender As Object, ByVal EventArgs As System.Windows.Forms.MouseEventArgs) Handles Button1.MouseDown
         Dim os As Point = Me.PointToClient(Cursor.Position)
         KDMX = os.X
         KDMY = os.Y
@@ -828,11 +828,11 @@ Public Class Form1
 
     End Sub
 
-    Private Sub button1_MouseLeave(ByVal sender As Object, ByVal e As EventArgs) Handles Button1.MouseLeave
+    Private Sub Button1_MouseLeave(ByVal sender As Object, ByVal e As EventArgs) Handles Button1.MouseLeave
         Setumei.Visible = False
     End Sub
 
-    Private Sub button1_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Button1.MouseUp
+    Private Sub Button1_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Button1.MouseUp
 
         RMX = Nothing
         RMY = Nothing
@@ -845,7 +845,7 @@ Public Class Form1
         Cursor = Cursors.Default
     End Sub
 
-    Private Sub button1_MouseMove(ByVal sender As Object, ByVal EventArgs As System.Windows.Forms.MouseEventArgs) Handles Button1.MouseMove
+    Private Sub Button1_MouseMove(ByVal sender As Object, ByVal EventArgs As System.Windows.Forms.MouseEventArgs) Handles Button1.MouseMove
         Dim os As Point = Me.PointToClient(Cursor.Position)
         ' Keeps the 15 px handle at Left ≥ 0 and Top ≥ 60. It is drawn centred under the cursor,
         ' and the magnifier sits 15 px to its right and below it.
@@ -1120,7 +1120,7 @@ Public Class Form1
         Setumei.Visible = False
     End Sub
 
-    Private Sub panel1_MouseWheel(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Panel1.MouseWheel
+    Private Sub Panel1_MouseWheel(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Panel1.MouseWheel
         If st = 0 Then Exit Sub
         ' Scrolling moves PictureBox2 inside the panel, so the magnifier is redrawn from the
         ' pixels now under the marker.
